@@ -1,0 +1,274 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.TextBox3 = New System.Windows.Forms.TextBox
+        Me.TextBox2 = New System.Windows.Forms.TextBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.TxtServerIPAddess = New System.Windows.Forms.TextBox
+        Me.RdoServerComputer = New System.Windows.Forms.RadioButton
+        Me.RdoLocalComputer = New System.Windows.Forms.RadioButton
+        Me.bottUser = New System.Windows.Forms.TextBox
+        Me.bottpass = New System.Windows.Forms.TextBox
+        Me.PasswordLabel = New System.Windows.Forms.Label
+        Me.UsernameLabel = New System.Windows.Forms.Label
+        Me.OK = New System.Windows.Forms.Button
+        Me.ExitOK = New System.Windows.Forms.Button
+        Me.GroupBox1.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.Button1)
+        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.Panel1)
+        Me.GroupBox1.Controls.Add(Me.RdoServerComputer)
+        Me.GroupBox1.Controls.Add(Me.RdoLocalComputer)
+        Me.GroupBox1.Location = New System.Drawing.Point(11, 89)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(380, 157)
+        Me.GroupBox1.TabIndex = 14
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "خيارات خادم قواعد البيانات"
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(299, 92)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(75, 23)
+        Me.Button1.TabIndex = 2
+        Me.Button1.Text = "حفظ"
+        Me.Button1.UseVisualStyleBackColor = True
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Enabled = False
+        Me.Label4.Location = New System.Drawing.Point(12, 19)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(13, 13)
+        Me.Label4.TabIndex = 8
+        Me.Label4.Text = "0"
+        Me.Label4.Visible = False
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.Label3)
+        Me.Panel1.Controls.Add(Me.Label2)
+        Me.Panel1.Controls.Add(Me.TextBox3)
+        Me.Panel1.Controls.Add(Me.TextBox2)
+        Me.Panel1.Controls.Add(Me.Label1)
+        Me.Panel1.Controls.Add(Me.TxtServerIPAddess)
+        Me.Panel1.Location = New System.Drawing.Point(9, 65)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(283, 84)
+        Me.Panel1.TabIndex = 6
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(205, 58)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(59, 13)
+        Me.Label3.TabIndex = 13
+        Me.Label3.Text = "كلمة المرور"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(201, 32)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(81, 13)
+        Me.Label2.TabIndex = 12
+        Me.Label2.Text = "اسم المستخدم"
+        '
+        'TextBox3
+        '
+        Me.TextBox3.Location = New System.Drawing.Point(3, 55)
+        Me.TextBox3.Name = "TextBox3"
+        Me.TextBox3.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.TextBox3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.TextBox3.Size = New System.Drawing.Size(196, 20)
+        Me.TextBox3.TabIndex = 2
+        Me.TextBox3.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'TextBox2
+        '
+        Me.TextBox2.Location = New System.Drawing.Point(3, 29)
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.TextBox2.Size = New System.Drawing.Size(196, 20)
+        Me.TextBox2.TabIndex = 1
+        Me.TextBox2.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(205, 6)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(77, 13)
+        Me.Label1.TabIndex = 9
+        Me.Label1.Text = "عنوان IP الخادم"
+        '
+        'TxtServerIPAddess
+        '
+        Me.TxtServerIPAddess.Location = New System.Drawing.Point(3, 3)
+        Me.TxtServerIPAddess.Name = "TxtServerIPAddess"
+        Me.TxtServerIPAddess.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.TxtServerIPAddess.Size = New System.Drawing.Size(196, 20)
+        Me.TxtServerIPAddess.TabIndex = 0
+        Me.TxtServerIPAddess.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'RdoServerComputer
+        '
+        Me.RdoServerComputer.AutoSize = True
+        Me.RdoServerComputer.Location = New System.Drawing.Point(171, 42)
+        Me.RdoServerComputer.Name = "RdoServerComputer"
+        Me.RdoServerComputer.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.RdoServerComputer.Size = New System.Drawing.Size(121, 17)
+        Me.RdoServerComputer.TabIndex = 1
+        Me.RdoServerComputer.TabStop = True
+        Me.RdoServerComputer.Text = "على الكمبيوتر الخادم"
+        Me.RdoServerComputer.UseVisualStyleBackColor = True
+        '
+        'RdoLocalComputer
+        '
+        Me.RdoLocalComputer.AutoSize = True
+        Me.RdoLocalComputer.Location = New System.Drawing.Point(164, 19)
+        Me.RdoLocalComputer.Name = "RdoLocalComputer"
+        Me.RdoLocalComputer.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.RdoLocalComputer.Size = New System.Drawing.Size(128, 17)
+        Me.RdoLocalComputer.TabIndex = 0
+        Me.RdoLocalComputer.TabStop = True
+        Me.RdoLocalComputer.Text = "على الكمبيوتر المحلي"
+        Me.RdoLocalComputer.UseVisualStyleBackColor = True
+        '
+        'bottUser
+        '
+        Me.bottUser.Location = New System.Drawing.Point(103, 8)
+        Me.bottUser.Name = "bottUser"
+        Me.bottUser.Size = New System.Drawing.Size(289, 20)
+        Me.bottUser.TabIndex = 0
+        Me.bottUser.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'bottpass
+        '
+        Me.bottpass.Location = New System.Drawing.Point(103, 34)
+        Me.bottpass.Name = "bottpass"
+        Me.bottpass.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.bottpass.Size = New System.Drawing.Size(289, 20)
+        Me.bottpass.TabIndex = 1
+        Me.bottpass.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'PasswordLabel
+        '
+        Me.PasswordLabel.Location = New System.Drawing.Point(10, 34)
+        Me.PasswordLabel.Name = "PasswordLabel"
+        Me.PasswordLabel.Size = New System.Drawing.Size(87, 20)
+        Me.PasswordLabel.TabIndex = 18
+        Me.PasswordLabel.Text = "كلمة المرور"
+        Me.PasswordLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'UsernameLabel
+        '
+        Me.UsernameLabel.Location = New System.Drawing.Point(10, 8)
+        Me.UsernameLabel.Name = "UsernameLabel"
+        Me.UsernameLabel.Size = New System.Drawing.Size(87, 20)
+        Me.UsernameLabel.TabIndex = 17
+        Me.UsernameLabel.Text = "اسم المستخدم"
+        Me.UsernameLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'OK
+        '
+        Me.OK.Enabled = False
+        Me.OK.Location = New System.Drawing.Point(103, 60)
+        Me.OK.Name = "OK"
+        Me.OK.Size = New System.Drawing.Size(99, 23)
+        Me.OK.TabIndex = 3
+        Me.OK.Text = "تسجيل الدخول"
+        Me.OK.UseVisualStyleBackColor = True
+        '
+        'ExitOK
+        '
+        Me.ExitOK.Location = New System.Drawing.Point(291, 60)
+        Me.ExitOK.Name = "ExitOK"
+        Me.ExitOK.Size = New System.Drawing.Size(100, 23)
+        Me.ExitOK.TabIndex = 4
+        Me.ExitOK.Text = "خروج"
+        Me.ExitOK.UseVisualStyleBackColor = True
+        '
+        'Form1
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(404, 252)
+        Me.Controls.Add(Me.ExitOK)
+        Me.Controls.Add(Me.OK)
+        Me.Controls.Add(Me.PasswordLabel)
+        Me.Controls.Add(Me.UsernameLabel)
+        Me.Controls.Add(Me.bottpass)
+        Me.Controls.Add(Me.bottUser)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "Form1"
+        Me.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.RightToLeftLayout = True
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "تسجيل الدخول"
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TxtServerIPAddess As System.Windows.Forms.TextBox
+    Friend WithEvents RdoServerComputer As System.Windows.Forms.RadioButton
+    Friend WithEvents RdoLocalComputer As System.Windows.Forms.RadioButton
+    Friend WithEvents bottUser As System.Windows.Forms.TextBox
+    Friend WithEvents bottpass As System.Windows.Forms.TextBox
+    Friend WithEvents PasswordLabel As System.Windows.Forms.Label
+    Friend WithEvents UsernameLabel As System.Windows.Forms.Label
+    Friend WithEvents OK As System.Windows.Forms.Button
+    Friend WithEvents ExitOK As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+
+End Class

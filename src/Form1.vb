@@ -1,0 +1,126 @@
+Imports System.Data.SqlClient
+Imports System.Data.OleDb
+
+
+Public Class Form1
+    Dim winClass As New Class1
+    Public AConStr As String = String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Jet OLEDB:DataBase Password=<password>;Data Source={0}\DATABASE\Settings.mdb;", Application.StartupPath)
+    Public ACon As New OleDbConnection(AConStr)
+    Public ACmd As New OleDbCommand
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Class1.sqlconn.ConnectionString = "server=192.168.1.95,49422;Network Library=DBMSSOCN;Initial Catalog=BRILALIN_ksa; UID=sa;PWD=<password>;"
+
+        commmm()
+    End Sub
+
+    Private Sub TextBox4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bottpass.TextChanged
+        On Error Resume Next
+        OK.Enabled = bottpass.TextLength > 0
+
+    End Sub
+
+    Private Sub ExitOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitOK.Click
+        Application.Exit()
+    End Sub
+
+    Private Sub RdoLocalComputer_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdoLocalComputer.CheckedChanged
+        TxtServerIPAddess.Enabled = False
+        TextBox2.Enabled = False
+        TextBox3.Enabled = False
+    End Sub
+
+    Private Sub RdoServerComputer_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdoServerComputer.CheckedChanged
+        TxtServerIPAddess.Enabled = True
+        TextBox2.Enabled = True
+        TextBox3.Enabled = True
+    End Sub
+
+    Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK.Click
+
+        Dim command As SqlClient.SqlCommand
+        Try
+            If bottUser.Text = "" Then
+                MsgBox("إدخل اسم المستخدم", MsgBoxStyle.Exclamation, "حقل إجباري")
+                bottUser.Focus()
+                Exit Sub
+            End If
+
+            If bottpass.Text = "" Then
+                MsgBox("لابد من إدخل كلمة السر", MsgBoxStyle.Exclamation, "حقل إجباري")
+                bottpass.Focus()
+                Exit Sub
+            End If
+
+            command = New SqlClient.SqlCommand("select count(Auto_Emp) from Employee where Username=@Username and password=@Password", sqlconn)
+            command.Parameters.AddWithValue("@Username", bottUser.Text)
+            command.Parameters.AddWithValue("@Password", Val(bottpass.Text))
+            If sqlconn.State = ConnectionState.Closed Then
+                sqlconn.Open()
+
+            End If
+            If command.ExecuteScalar <= 0 Then
+                MsgBox("عفوا لم نجد بياناتك في القاعدة.", MsgBoxStyle.Critical, "دخول")
+            Else
+                fusername = bottUser.Text
+                Formmenu.Show()
+                Me.Hide()
+            End If
+
+
+
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ACmd.Connection = ACon
+        ACmd.CommandType = CommandType.Text
+        ACmd.CommandText = "UPDATE CTS SET [OnLocalComputer] = ? , [OnComputerServer] = ?,  [ServerIPAddress] = ?, [user] = ? , [Pass]= ? WHERE [ID] = ? "
+        ACmd.Parameters.Clear()
+        ACmd.Parameters.AddWithValue("@OnLocalComputer", RdoLocalComputer.Checked)
+        ACmd.Parameters.AddWithValue("@OnComputerServer", RdoServerComputer.Checked)
+        ACmd.Parameters.AddWithValue("@ServerIPAddress", TxtServerIPAddess.Text)
+        ACmd.Parameters.AddWithValue("@user", TextBox2.Text)
+        ACmd.Parameters.AddWithValue("@Pass", TextBox3.Text)
+        ACmd.Parameters.AddWithValue("@ID", Val(Label4.Text))
+        ACon.Open()
+        ACmd.ExecuteNonQuery()
+        ACon.Close()
+        MsgBox("تمت عملية الحفظ بنجاح", MsgBoxStyle.MsgBoxRight, "برنامج الوسيط")
+        Button1.Enabled = False
+
+    End Sub
+
+
+    Sub commmm()
+        ACon.Open()
+        Dim comClients As New OleDbDataAdapter("select * from CTS", ACon)
+        Dim comModel As New DataSet
+        comClients.Fill(comModel, "CTS")
+        ACon.Close()
+
+        RdoLocalComputer.DataBindings.Add("Checked", comModel, "CTS.OnLocalComputer")
+        RdoServerComputer.DataBindings.Add("Checked", comModel, "CTS.OnComputerServer")
+        TxtServerIPAddess.DataBindings.Add("Text", comModel, "CTS.ServerIPAddress")
+        TextBox2.DataBindings.Add("Text", comModel, "CTS.user")
+        TextBox3.DataBindings.Add("Text", comModel, "CTS.pass")
+        Label4.DataBindings.Add("Text", comModel, "CTS.id")
+
+
+        If RdoLocalComputer.Checked = True Then
+            RdoLocalComputer.Checked = True
+            TxtServerIPAddess.Enabled = False
+            TextBox2.Enabled = False
+            TextBox3.Enabled = False
+        End If
+
+        If RdoServerComputer.Checked = True Then
+            RdoServerComputer.Checked = True
+            TxtServerIPAddess.Enabled = True
+            TextBox2.Enabled = True
+            TextBox3.Enabled = True
+        End If
+    End Sub
+End Class

@@ -8,7 +8,7 @@ Public Class Form1
     Public ACon As New OleDbConnection(AConStr)
     Public ACmd As New OleDbCommand
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Class1.sqlconn.ConnectionString = "server=192.168.1.95,49422;Network Library=DBMSSOCN;Initial Catalog=BRILALIN_ksa; UID=sa;PWD=<password>;"
+        Class1.sqlconn.ConnectionString = ConfigurationManager.ConnectionStrings("BRILALIN_ksa").ConnectionString
 
         commmm()
     End Sub

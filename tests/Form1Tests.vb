@@ -17,7 +17,7 @@ Public Class StandIn
         Dim store As String = Path.Combine(folder, "DATABASE", "BRILALIN_ksa.db")
         File.Delete(store)
         server = Process.Start("mono", String.Format("""{0}"" 1433 ""{1}""", Path.Combine(folder, "TdsServer.exe"), store))
-        Do ' until it listens, which it does once the store is made
+        Do Until server.HasExited ' waits until it listens, which it does once the store is made
             Try
                 Call New Net.Sockets.TcpClient("127.0.0.1", 1433).Close()
                 Exit Do

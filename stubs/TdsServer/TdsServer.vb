@@ -38,7 +38,8 @@ Module TdsServer
                     Do
                         header = reader.ReadBytes(8)
                         If header.Length < 8 Then Return
-                        message.Write(reader.ReadBytes(header(2) * 256 + header(3) - 8), 0, header(2) * 256 + header(3) - 8)
+                        Dim payload As Byte() = reader.ReadBytes(header(2) * 256 + header(3) - 8)
+                        message.Write(payload, 0, payload.Length)
                     Loop Until (header(1) And 1) = 1
                     Dim reply As New MemoryStream, writer As New BinaryWriter(reply)
                     Select Case header(0)
@@ -53,7 +54,8 @@ Module TdsServer
                             writer.Write(New Byte() {14, 0, 0, 0, &HE3, 8, 0, 7, 5, 9, 4, &HD0, 0, &H34, 0})
                             WriteDone(writer, 0, 0)
                         Case &H3
-                            Execute(New BinaryReader(New MemoryStream(message.ToArray())), writer)
+                            message.Position = 0
+                            Execute(New BinaryReader(message), writer)
                     End Select
                     Dim length As Integer = reply.Length + 8
                     stream.Write(New Byte() {4, 1, CByte(length >> 8), CByte(length And &HFF), 0, 0, 1, 0}, 0, 8)

@@ -53,7 +53,7 @@ Public Class Form1
 
             command = New SqlClient.SqlCommand("select count(Auto_Emp) from Employee where Username=@Username and password=@Password", sqlconn)
             command.Parameters.AddWithValue("@Username", bottUser.Text)
-            command.Parameters.AddWithValue("@Password", Val(bottpass.Text))
+            command.Parameters.AddWithValue("@Password", bottpass.Text)
             If sqlconn.State = ConnectionState.Closed Then
                 sqlconn.Open()
 

@@ -27,7 +27,7 @@ Public Class StandIn
         Loop
         Using connection As New SqliteConnection("Data Source=" & store)
             connection.Open()
-            Call New SqliteCommand("INSERT INTO Employee (Username, password) VALUES ('ali', 1234)", connection).ExecuteNonQuery()
+            Call New SqliteCommand("INSERT INTO Employee (Username, password) VALUES ('ali', 'pass1234')", connection).ExecuteNonQuery()
         End Using
     End Sub
 
@@ -153,8 +153,8 @@ Public Class Form1Tests
     Public Sub RightPasswordOpensTheMenuAndClosingItEndsTheProgram()
         Dim form As Form1 = StartForm()
         form.bottUser.Text = "ali"
-        form.bottpass.Text = "1234"
-        form.OK.PerformClick()
+        form.bottpass.Text = "pass1234"
+        Assert.Null(ClickAndReadBox(form.OK))
         Assert.Equal("ali", Class1.fusername)
         Assert.False(form.Visible)
         Dim menu As Formmenu = Application.OpenForms.OfType(Of Formmenu)().Single()

@@ -1,1 +1,1 @@
-CREATE TABLE Employee (Auto_Emp INTEGER PRIMARY KEY, Username NVARCHAR(50), password INT);
+CREATE TABLE Employee (Auto_Emp INTEGER PRIMARY KEY, Username NVARCHAR(50), password NVARCHAR(50));

@@ -85,9 +85,15 @@ Public Class Form1
         ACmd.Parameters.AddWithValue("@user", TextBox2.Text)
         ACmd.Parameters.AddWithValue("@Pass", TextBox3.Text)
         ACmd.Parameters.AddWithValue("@ID", Val(Label4.Text))
-        ACon.Open()
-        ACmd.ExecuteNonQuery()
-        ACon.Close()
+        Try
+            ACon.Open()
+            ACmd.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Exit Sub
+        Finally
+            ACon.Close()
+        End Try
         MsgBox("تمت عملية الحفظ بنجاح", MsgBoxStyle.MsgBoxRight, "برنامج الوسيط")
         Button1.Enabled = False
 

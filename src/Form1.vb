@@ -10,7 +10,7 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Class1.sqlconn.ConnectionString = ConfigurationManager.ConnectionStrings("BRILALIN_ksa").ConnectionString
 
-        commmm()
+        LoadSettings()
     End Sub
 
     Private Sub TextBox4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bottpass.TextChanged
@@ -100,19 +100,19 @@ Public Class Form1
     End Sub
 
 
-    Sub commmm()
+    Sub LoadSettings()
         ACon.Open()
-        Dim comClients As New OleDbDataAdapter("select * from CTS", ACon)
-        Dim comModel As New DataSet
-        comClients.Fill(comModel, "CTS")
+        Dim settingsAdapter As New OleDbDataAdapter("select * from CTS", ACon)
+        Dim settings As New DataSet
+        settingsAdapter.Fill(settings, "CTS")
         ACon.Close()
 
-        RdoLocalComputer.DataBindings.Add("Checked", comModel, "CTS.OnLocalComputer")
-        RdoServerComputer.DataBindings.Add("Checked", comModel, "CTS.OnComputerServer")
-        TxtServerIPAddess.DataBindings.Add("Text", comModel, "CTS.ServerIPAddress")
-        TextBox2.DataBindings.Add("Text", comModel, "CTS.user")
-        TextBox3.DataBindings.Add("Text", comModel, "CTS.pass")
-        Label4.DataBindings.Add("Text", comModel, "CTS.id")
+        RdoLocalComputer.DataBindings.Add("Checked", settings, "CTS.OnLocalComputer")
+        RdoServerComputer.DataBindings.Add("Checked", settings, "CTS.OnComputerServer")
+        TxtServerIPAddess.DataBindings.Add("Text", settings, "CTS.ServerIPAddress")
+        TextBox2.DataBindings.Add("Text", settings, "CTS.user")
+        TextBox3.DataBindings.Add("Text", settings, "CTS.pass")
+        Label4.DataBindings.Add("Text", settings, "CTS.id")
 
 
         If RdoLocalComputer.Checked = True Then

@@ -3,7 +3,6 @@ Imports System.Data.OleDb
 
 
 Public Class Form1
-    Dim winClass As New Class1
     Public AConStr As String = String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Jet OLEDB:DataBase Password=<password>;Data Source={0}\DATABASE\Settings.mdb;", Application.StartupPath)
     Public ACon As New OleDbConnection(AConStr)
     Public ACmd As New OleDbCommand

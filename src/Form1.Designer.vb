@@ -34,8 +34,8 @@ Partial Class Form1
         Me.TxtServerIPAddess = New System.Windows.Forms.TextBox
         Me.RdoServerComputer = New System.Windows.Forms.RadioButton
         Me.RdoLocalComputer = New System.Windows.Forms.RadioButton
-        Me.bottUser = New System.Windows.Forms.TextBox
-        Me.bottpass = New System.Windows.Forms.TextBox
+        Me.TxtUserName = New System.Windows.Forms.TextBox
+        Me.TxtPassword = New System.Windows.Forms.TextBox
         Me.PasswordLabel = New System.Windows.Forms.Label
         Me.UsernameLabel = New System.Windows.Forms.Label
         Me.OK = New System.Windows.Forms.Button
@@ -170,22 +170,22 @@ Partial Class Form1
         Me.RdoLocalComputer.Text = "على الكمبيوتر المحلي"
         Me.RdoLocalComputer.UseVisualStyleBackColor = True
         '
-        'bottUser
+        'TxtUserName
         '
-        Me.bottUser.Location = New System.Drawing.Point(103, 8)
-        Me.bottUser.Name = "bottUser"
-        Me.bottUser.Size = New System.Drawing.Size(289, 20)
-        Me.bottUser.TabIndex = 0
-        Me.bottUser.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.TxtUserName.Location = New System.Drawing.Point(103, 8)
+        Me.TxtUserName.Name = "TxtUserName"
+        Me.TxtUserName.Size = New System.Drawing.Size(289, 20)
+        Me.TxtUserName.TabIndex = 0
+        Me.TxtUserName.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'bottpass
+        'TxtPassword
         '
-        Me.bottpass.Location = New System.Drawing.Point(103, 34)
-        Me.bottpass.Name = "bottpass"
-        Me.bottpass.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.bottpass.Size = New System.Drawing.Size(289, 20)
-        Me.bottpass.TabIndex = 1
-        Me.bottpass.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.TxtPassword.Location = New System.Drawing.Point(103, 34)
+        Me.TxtPassword.Name = "TxtPassword"
+        Me.TxtPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.TxtPassword.Size = New System.Drawing.Size(289, 20)
+        Me.TxtPassword.TabIndex = 1
+        Me.TxtPassword.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'PasswordLabel
         '
@@ -233,8 +233,8 @@ Partial Class Form1
         Me.Controls.Add(Me.OK)
         Me.Controls.Add(Me.PasswordLabel)
         Me.Controls.Add(Me.UsernameLabel)
-        Me.Controls.Add(Me.bottpass)
-        Me.Controls.Add(Me.bottUser)
+        Me.Controls.Add(Me.TxtPassword)
+        Me.Controls.Add(Me.TxtUserName)
         Me.Controls.Add(Me.GroupBox1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
@@ -263,8 +263,8 @@ Partial Class Form1
     Friend WithEvents TxtServerIPAddess As System.Windows.Forms.TextBox
     Friend WithEvents RdoServerComputer As System.Windows.Forms.RadioButton
     Friend WithEvents RdoLocalComputer As System.Windows.Forms.RadioButton
-    Friend WithEvents bottUser As System.Windows.Forms.TextBox
-    Friend WithEvents bottpass As System.Windows.Forms.TextBox
+    Friend WithEvents TxtUserName As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPassword As System.Windows.Forms.TextBox
     Friend WithEvents PasswordLabel As System.Windows.Forms.Label
     Friend WithEvents UsernameLabel As System.Windows.Forms.Label
     Friend WithEvents OK As System.Windows.Forms.Button

@@ -12,9 +12,9 @@ Public Class Form1
         LoadSettings()
     End Sub
 
-    Private Sub TextBox4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bottpass.TextChanged
+    Private Sub TxtPassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtPassword.TextChanged
         On Error Resume Next
-        OK.Enabled = bottpass.TextLength > 0
+        OK.Enabled = TxtPassword.TextLength > 0
 
     End Sub
 
@@ -38,21 +38,21 @@ Public Class Form1
 
         Dim command As SqlClient.SqlCommand
         Try
-            If bottUser.Text = "" Then
+            If TxtUserName.Text = "" Then
                 MsgBox("إدخل اسم المستخدم", MsgBoxStyle.Exclamation, "حقل إجباري")
-                bottUser.Focus()
+                TxtUserName.Focus()
                 Exit Sub
             End If
 
-            If bottpass.Text = "" Then
+            If TxtPassword.Text = "" Then
                 MsgBox("لابد من إدخل كلمة السر", MsgBoxStyle.Exclamation, "حقل إجباري")
-                bottpass.Focus()
+                TxtPassword.Focus()
                 Exit Sub
             End If
 
             command = New SqlClient.SqlCommand("select count(Auto_Emp) from Employee where Username=@Username and password=@Password", sqlconn)
-            command.Parameters.AddWithValue("@Username", bottUser.Text)
-            command.Parameters.AddWithValue("@Password", bottpass.Text)
+            command.Parameters.AddWithValue("@Username", TxtUserName.Text)
+            command.Parameters.AddWithValue("@Password", TxtPassword.Text)
             If sqlconn.State = ConnectionState.Closed Then
                 sqlconn.Open()
 
@@ -60,7 +60,7 @@ Public Class Form1
             If command.ExecuteScalar <= 0 Then
                 MsgBox("عفوا لم نجد بياناتك في القاعدة.", MsgBoxStyle.Critical, "دخول")
             Else
-                fusername = bottUser.Text
+                fusername = TxtUserName.Text
                 Formmenu.Show()
                 Me.Hide()
             End If

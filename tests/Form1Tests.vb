@@ -122,20 +122,20 @@ Public Class Form1Tests
     Public Sub LoginButtonIsEnabledOnlyWhilePasswordHoldsText()
         Dim form As Form1 = StartForm()
         Assert.False(form.OK.Enabled)
-        form.bottpass.Text = "1"
+        form.TxtPassword.Text = "1"
         Assert.True(form.OK.Enabled)
-        form.bottpass.Text = ""
+        form.TxtPassword.Text = ""
         Assert.False(form.OK.Enabled)
     End Sub
 
     <Fact>
     Public Sub EachEmptyFieldWarns()
         Dim form As Form1 = StartForm()
-        form.bottpass.Text = "1234"
+        form.TxtPassword.Text = "1234"
         Assert.Equal("إدخل اسم المستخدم", ClickAndReadBox(form.OK))
-        Assert.True(form.bottUser.Focused)
-        form.bottUser.Text = "ali"
-        form.bottpass.Text = ""
+        Assert.True(form.TxtUserName.Focused)
+        form.TxtUserName.Text = "ali"
+        form.TxtPassword.Text = ""
         form.OK.Enabled = True
         Assert.Equal("لابد من إدخل كلمة السر", ClickAndReadBox(form.OK))
     End Sub
@@ -143,8 +143,8 @@ Public Class Form1Tests
     <Fact>
     Public Sub WrongPasswordIsRefused()
         Dim form As Form1 = StartForm()
-        form.bottUser.Text = "ali"
-        form.bottpass.Text = "4321"
+        form.TxtUserName.Text = "ali"
+        form.TxtPassword.Text = "4321"
         Assert.Equal("عفوا لم نجد بياناتك في القاعدة.", ClickAndReadBox(form.OK))
         Assert.True(form.Visible)
     End Sub
@@ -152,8 +152,8 @@ Public Class Form1Tests
     <Fact>
     Public Sub RightPasswordOpensTheMenuAndClosingItEndsTheProgram()
         Dim form As Form1 = StartForm()
-        form.bottUser.Text = "ali"
-        form.bottpass.Text = "pass1234"
+        form.TxtUserName.Text = "ali"
+        form.TxtPassword.Text = "pass1234"
         Assert.Null(ClickAndReadBox(form.OK))
         Assert.Equal("ali", Class1.fusername)
         Assert.False(form.Visible)
@@ -167,8 +167,8 @@ Public Class Form1Tests
     Public Sub DatabaseErrorShowsItsMessage()
         Dim form As Form1 = StartForm()
         Class1.sqlconn.ConnectionString = "server=tcp:127.0.0.1,1;Initial Catalog=BRILALIN_ksa;Connect Timeout=2"
-        form.bottUser.Text = "ali"
-        form.bottpass.Text = "1234"
+        form.TxtUserName.Text = "ali"
+        form.TxtPassword.Text = "1234"
         Assert.NotEmpty(ClickAndReadBox(form.OK))
         Assert.True(form.Visible)
     End Sub

@@ -28,10 +28,10 @@ Partial Class Form1
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.Label3 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
-        Me.TextBox3 = New System.Windows.Forms.TextBox
-        Me.TextBox2 = New System.Windows.Forms.TextBox
+        Me.TxtServerPassword = New System.Windows.Forms.TextBox
+        Me.TxtServerUser = New System.Windows.Forms.TextBox
         Me.Label1 = New System.Windows.Forms.Label
-        Me.TxtServerIPAddess = New System.Windows.Forms.TextBox
+        Me.TxtServerIPAddress = New System.Windows.Forms.TextBox
         Me.RdoServerComputer = New System.Windows.Forms.RadioButton
         Me.RdoLocalComputer = New System.Windows.Forms.RadioButton
         Me.TxtUserName = New System.Windows.Forms.TextBox
@@ -82,10 +82,10 @@ Partial Class Form1
         '
         Me.Panel1.Controls.Add(Me.Label3)
         Me.Panel1.Controls.Add(Me.Label2)
-        Me.Panel1.Controls.Add(Me.TextBox3)
-        Me.Panel1.Controls.Add(Me.TextBox2)
+        Me.Panel1.Controls.Add(Me.TxtServerPassword)
+        Me.Panel1.Controls.Add(Me.TxtServerUser)
         Me.Panel1.Controls.Add(Me.Label1)
-        Me.Panel1.Controls.Add(Me.TxtServerIPAddess)
+        Me.Panel1.Controls.Add(Me.TxtServerIPAddress)
         Me.Panel1.Location = New System.Drawing.Point(9, 65)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(283, 84)
@@ -109,24 +109,24 @@ Partial Class Form1
         Me.Label2.TabIndex = 12
         Me.Label2.Text = "اسم المستخدم"
         '
-        'TextBox3
+        'TxtServerPassword
         '
-        Me.TextBox3.Location = New System.Drawing.Point(3, 55)
-        Me.TextBox3.Name = "TextBox3"
-        Me.TextBox3.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.TextBox3.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.TextBox3.Size = New System.Drawing.Size(196, 20)
-        Me.TextBox3.TabIndex = 2
-        Me.TextBox3.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.TxtServerPassword.Location = New System.Drawing.Point(3, 55)
+        Me.TxtServerPassword.Name = "TxtServerPassword"
+        Me.TxtServerPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.TxtServerPassword.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.TxtServerPassword.Size = New System.Drawing.Size(196, 20)
+        Me.TxtServerPassword.TabIndex = 2
+        Me.TxtServerPassword.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'TextBox2
+        'TxtServerUser
         '
-        Me.TextBox2.Location = New System.Drawing.Point(3, 29)
-        Me.TextBox2.Name = "TextBox2"
-        Me.TextBox2.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.TextBox2.Size = New System.Drawing.Size(196, 20)
-        Me.TextBox2.TabIndex = 1
-        Me.TextBox2.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.TxtServerUser.Location = New System.Drawing.Point(3, 29)
+        Me.TxtServerUser.Name = "TxtServerUser"
+        Me.TxtServerUser.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.TxtServerUser.Size = New System.Drawing.Size(196, 20)
+        Me.TxtServerUser.TabIndex = 1
+        Me.TxtServerUser.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Label1
         '
@@ -137,14 +137,14 @@ Partial Class Form1
         Me.Label1.TabIndex = 9
         Me.Label1.Text = "عنوان IP الخادم"
         '
-        'TxtServerIPAddess
+        'TxtServerIPAddress
         '
-        Me.TxtServerIPAddess.Location = New System.Drawing.Point(3, 3)
-        Me.TxtServerIPAddess.Name = "TxtServerIPAddess"
-        Me.TxtServerIPAddess.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.TxtServerIPAddess.Size = New System.Drawing.Size(196, 20)
-        Me.TxtServerIPAddess.TabIndex = 0
-        Me.TxtServerIPAddess.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.TxtServerIPAddress.Location = New System.Drawing.Point(3, 3)
+        Me.TxtServerIPAddress.Name = "TxtServerIPAddress"
+        Me.TxtServerIPAddress.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.TxtServerIPAddress.Size = New System.Drawing.Size(196, 20)
+        Me.TxtServerIPAddress.TabIndex = 0
+        Me.TxtServerIPAddress.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'RdoServerComputer
         '
@@ -257,10 +257,10 @@ Partial Class Form1
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
-    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtServerPassword As System.Windows.Forms.TextBox
+    Friend WithEvents TxtServerUser As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents TxtServerIPAddess As System.Windows.Forms.TextBox
+    Friend WithEvents TxtServerIPAddress As System.Windows.Forms.TextBox
     Friend WithEvents RdoServerComputer As System.Windows.Forms.RadioButton
     Friend WithEvents RdoLocalComputer As System.Windows.Forms.RadioButton
     Friend WithEvents TxtUserName As System.Windows.Forms.TextBox

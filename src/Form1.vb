@@ -23,15 +23,15 @@ Public Class Form1
     End Sub
 
     Private Sub RdoLocalComputer_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdoLocalComputer.CheckedChanged
-        TxtServerIPAddess.Enabled = False
-        TextBox2.Enabled = False
-        TextBox3.Enabled = False
+        TxtServerIPAddress.Enabled = False
+        TxtServerUser.Enabled = False
+        TxtServerPassword.Enabled = False
     End Sub
 
     Private Sub RdoServerComputer_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdoServerComputer.CheckedChanged
-        TxtServerIPAddess.Enabled = True
-        TextBox2.Enabled = True
-        TextBox3.Enabled = True
+        TxtServerIPAddress.Enabled = True
+        TxtServerUser.Enabled = True
+        TxtServerPassword.Enabled = True
     End Sub
 
     Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK.Click
@@ -80,9 +80,9 @@ Public Class Form1
         ACmd.Parameters.Clear()
         ACmd.Parameters.AddWithValue("@OnLocalComputer", RdoLocalComputer.Checked)
         ACmd.Parameters.AddWithValue("@OnComputerServer", RdoServerComputer.Checked)
-        ACmd.Parameters.AddWithValue("@ServerIPAddress", TxtServerIPAddess.Text)
-        ACmd.Parameters.AddWithValue("@user", TextBox2.Text)
-        ACmd.Parameters.AddWithValue("@Pass", TextBox3.Text)
+        ACmd.Parameters.AddWithValue("@ServerIPAddress", TxtServerIPAddress.Text)
+        ACmd.Parameters.AddWithValue("@user", TxtServerUser.Text)
+        ACmd.Parameters.AddWithValue("@Pass", TxtServerPassword.Text)
         ACmd.Parameters.AddWithValue("@ID", Val(Label4.Text))
         Try
             ACon.Open()
@@ -108,24 +108,24 @@ Public Class Form1
 
         RdoLocalComputer.DataBindings.Add("Checked", settings, "CTS.OnLocalComputer")
         RdoServerComputer.DataBindings.Add("Checked", settings, "CTS.OnComputerServer")
-        TxtServerIPAddess.DataBindings.Add("Text", settings, "CTS.ServerIPAddress")
-        TextBox2.DataBindings.Add("Text", settings, "CTS.user")
-        TextBox3.DataBindings.Add("Text", settings, "CTS.pass")
+        TxtServerIPAddress.DataBindings.Add("Text", settings, "CTS.ServerIPAddress")
+        TxtServerUser.DataBindings.Add("Text", settings, "CTS.user")
+        TxtServerPassword.DataBindings.Add("Text", settings, "CTS.pass")
         Label4.DataBindings.Add("Text", settings, "CTS.id")
 
 
         If RdoLocalComputer.Checked = True Then
             RdoLocalComputer.Checked = True
-            TxtServerIPAddess.Enabled = False
-            TextBox2.Enabled = False
-            TextBox3.Enabled = False
+            TxtServerIPAddress.Enabled = False
+            TxtServerUser.Enabled = False
+            TxtServerPassword.Enabled = False
         End If
 
         If RdoServerComputer.Checked = True Then
             RdoServerComputer.Checked = True
-            TxtServerIPAddess.Enabled = True
-            TextBox2.Enabled = True
-            TextBox3.Enabled = True
+            TxtServerIPAddress.Enabled = True
+            TxtServerUser.Enabled = True
+            TxtServerPassword.Enabled = True
         End If
     End Sub
 End Class

@@ -80,35 +80,35 @@ Public Class Form1Tests
     Public Sub StartShowsTheSavedLocalChoiceWithServerFieldsDisabled()
         Dim form As Form1 = StartForm()
         Assert.True(form.RdoLocalComputer.Checked)
-        Assert.False(form.TxtServerIPAddess.Enabled Or form.TextBox2.Enabled Or form.TextBox3.Enabled)
+        Assert.False(form.TxtServerIPAddress.Enabled Or form.TxtServerUser.Enabled Or form.TxtServerPassword.Enabled)
     End Sub
 
     <Fact>
     Public Sub ChoosingServerEnablesTheFieldsAndLocalDisablesThem()
         Dim form As Form1 = StartForm()
         form.RdoServerComputer.Checked = True
-        Assert.True(form.TxtServerIPAddess.Enabled And form.TextBox2.Enabled And form.TextBox3.Enabled)
+        Assert.True(form.TxtServerIPAddress.Enabled And form.TxtServerUser.Enabled And form.TxtServerPassword.Enabled)
         form.RdoLocalComputer.Checked = True
-        Assert.False(form.TxtServerIPAddess.Enabled Or form.TextBox2.Enabled Or form.TextBox3.Enabled)
+        Assert.False(form.TxtServerIPAddress.Enabled Or form.TxtServerUser.Enabled Or form.TxtServerPassword.Enabled)
     End Sub
 
     <Fact>
     Public Sub SaveWritesTheOptionsThatTheNextStartShows()
         Dim form As Form1 = StartForm()
         form.RdoServerComputer.Checked = True
-        form.TxtServerIPAddess.Text = "127.0.0.1"
-        form.TextBox2.Text = "sa"
-        form.TextBox3.Text = "secret"
+        form.TxtServerIPAddress.Text = "127.0.0.1"
+        form.TxtServerUser.Text = "sa"
+        form.TxtServerPassword.Text = "secret"
         Assert.Equal("تمت عملية الحفظ بنجاح", ClickAndReadBox(form.Button1))
         Assert.False(form.Button1.Enabled)
 
         Dim again As Form1 = StartForm()
         Assert.True(again.RdoServerComputer.Checked)
         Assert.False(again.RdoLocalComputer.Checked)
-        Assert.True(again.TxtServerIPAddess.Enabled)
-        Assert.Equal("127.0.0.1", again.TxtServerIPAddess.Text)
-        Assert.Equal("sa", again.TextBox2.Text)
-        Assert.Equal("secret", again.TextBox3.Text)
+        Assert.True(again.TxtServerIPAddress.Enabled)
+        Assert.Equal("127.0.0.1", again.TxtServerIPAddress.Text)
+        Assert.Equal("sa", again.TxtServerUser.Text)
+        Assert.Equal("secret", again.TxtServerPassword.Text)
     End Sub
 
     <Fact>

@@ -23,8 +23,8 @@ Partial Class Form1
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
-        Me.Button1 = New System.Windows.Forms.Button
-        Me.Label4 = New System.Windows.Forms.Label
+        Me.Save = New System.Windows.Forms.Button
+        Me.IDLabel = New System.Windows.Forms.Label
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.Label3 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
@@ -46,8 +46,8 @@ Partial Class Form1
         '
         'GroupBox1
         '
-        Me.GroupBox1.Controls.Add(Me.Button1)
-        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.Save)
+        Me.GroupBox1.Controls.Add(Me.IDLabel)
         Me.GroupBox1.Controls.Add(Me.Panel1)
         Me.GroupBox1.Controls.Add(Me.RdoServerComputer)
         Me.GroupBox1.Controls.Add(Me.RdoLocalComputer)
@@ -58,25 +58,25 @@ Partial Class Form1
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "خيارات خادم قواعد البيانات"
         '
-        'Button1
+        'Save
         '
-        Me.Button1.Location = New System.Drawing.Point(299, 92)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(75, 23)
-        Me.Button1.TabIndex = 2
-        Me.Button1.Text = "حفظ"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.Save.Location = New System.Drawing.Point(299, 92)
+        Me.Save.Name = "Save"
+        Me.Save.Size = New System.Drawing.Size(75, 23)
+        Me.Save.TabIndex = 2
+        Me.Save.Text = "حفظ"
+        Me.Save.UseVisualStyleBackColor = True
         '
-        'Label4
+        'IDLabel
         '
-        Me.Label4.AutoSize = True
-        Me.Label4.Enabled = False
-        Me.Label4.Location = New System.Drawing.Point(12, 19)
-        Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(13, 13)
-        Me.Label4.TabIndex = 8
-        Me.Label4.Text = "0"
-        Me.Label4.Visible = False
+        Me.IDLabel.AutoSize = True
+        Me.IDLabel.Enabled = False
+        Me.IDLabel.Location = New System.Drawing.Point(12, 19)
+        Me.IDLabel.Name = "IDLabel"
+        Me.IDLabel.Size = New System.Drawing.Size(13, 13)
+        Me.IDLabel.TabIndex = 8
+        Me.IDLabel.Text = "0"
+        Me.IDLabel.Visible = False
         '
         'Panel1
         '
@@ -253,7 +253,7 @@ Partial Class Form1
 
     End Sub
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
-    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents IDLabel As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
@@ -269,6 +269,6 @@ Partial Class Form1
     Friend WithEvents UsernameLabel As System.Windows.Forms.Label
     Friend WithEvents OK As System.Windows.Forms.Button
     Friend WithEvents ExitOK As System.Windows.Forms.Button
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Save As System.Windows.Forms.Button
 
 End Class

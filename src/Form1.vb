@@ -73,7 +73,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Save.Click
         ACmd.Connection = ACon
         ACmd.CommandType = CommandType.Text
         ACmd.CommandText = "UPDATE CTS SET [OnLocalComputer] = ? , [OnComputerServer] = ?,  [ServerIPAddress] = ?, [user] = ? , [Pass]= ? WHERE [ID] = ? "
@@ -83,7 +83,7 @@ Public Class Form1
         ACmd.Parameters.AddWithValue("@ServerIPAddress", TxtServerIPAddress.Text)
         ACmd.Parameters.AddWithValue("@user", TxtServerUser.Text)
         ACmd.Parameters.AddWithValue("@Pass", TxtServerPassword.Text)
-        ACmd.Parameters.AddWithValue("@ID", Val(Label4.Text))
+        ACmd.Parameters.AddWithValue("@ID", Val(IDLabel.Text))
         Try
             ACon.Open()
             ACmd.ExecuteNonQuery()
@@ -94,7 +94,7 @@ Public Class Form1
             ACon.Close()
         End Try
         MsgBox("تمت عملية الحفظ بنجاح", MsgBoxStyle.MsgBoxRight, "برنامج الوسيط")
-        Button1.Enabled = False
+        Save.Enabled = False
 
     End Sub
 
@@ -111,7 +111,7 @@ Public Class Form1
         TxtServerIPAddress.DataBindings.Add("Text", settings, "CTS.ServerIPAddress")
         TxtServerUser.DataBindings.Add("Text", settings, "CTS.user")
         TxtServerPassword.DataBindings.Add("Text", settings, "CTS.pass")
-        Label4.DataBindings.Add("Text", settings, "CTS.id")
+        IDLabel.DataBindings.Add("Text", settings, "CTS.id")
 
 
         If RdoLocalComputer.Checked = True Then

@@ -99,8 +99,8 @@ Public Class Form1Tests
         form.TxtServerIPAddress.Text = "127.0.0.1"
         form.TxtServerUser.Text = "sa"
         form.TxtServerPassword.Text = "secret"
-        Assert.Equal("تمت عملية الحفظ بنجاح", ClickAndReadBox(form.Button1))
-        Assert.False(form.Button1.Enabled)
+        Assert.Equal("تمت عملية الحفظ بنجاح", ClickAndReadBox(form.Save))
+        Assert.False(form.Save.Enabled)
 
         Dim again As Form1 = StartForm()
         Assert.True(again.RdoServerComputer.Checked)
